@@ -2,6 +2,15 @@ Friend Class vazeni
     Inherits System.Windows.Forms.UserControl
     Sub New(ByVal comPort As Integer)
         InitializeComponent()
+        PortNo = comPort
+        m_UpdateScreen = New UpdateScreen(AddressOf SaveWeighing)
+        Try
+            SerialPort = New System.IO.Ports.SerialPort("COM" & PortNo)
+            AddHandler SerialPort.DataReceived, AddressOf DataReceivedHandler
+            SerialPort.Open()
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCr & vbCr & System.Environment.StackTrace, MsgBoxStyle.Critical, "Chyba")
+        End Try
     End Sub
 
     Dim ComVaha As Integer = 4
@@ -91,9 +100,9 @@ Friend Class vazeni
 
                         If isVaha Then
                             ' The weight line is the one after the line containing "Weigh": its
-                            ' first 8 characters are the value and characters 9 to 12 the unit. A
-                            ' line shorter than 9 characters throws, and the catch below clears
-                            ' isVaha.
+                            ' first 8 characters are the value and characters 9 to 12 the unit, as
+                            ' many of them as the line has. A line shorter than 8 characters throws,
+                            ' and the catch below clears isVaha.
                             mhmot = vystup.Substring(0, 8).Trim()
                             ' The decimal point is swapped for a comma so the number parses under
                             ' a culture that uses a comma as its decimal separator.
@@ -101,7 +110,7 @@ Friend Class vazeni
                                 ' Values of 999 or more are skipped and isVaha stays set, so the
                                 ' next line is tried as the weight.
                                 If (CType(mhmot.Replace(".", ","), Double) < 999) Then
-                                    mmj = vystup.Substring(9, 4).Trim()
+                                    mmj = Mid(vystup, 10, 4).Trim()
                                     isVaha = False
 
                                     found = True
@@ -135,6 +144,18 @@ Friend Class vazeni
 
     End Sub
 
+
+    ''' <summary>
+    ''' Saves the weighing that DataReceivedHandler has found, then reloads the list.
+    ''' </summary>
+    Private Sub SaveWeighing(ByVal plu As String, ByVal popis As String, ByVal mj As String, ByVal hmot As Double)
+        Try
+            database.Insert(Now, mj, hmot, plu, popis)
+        Catch ex As Exception
+            MsgBox(ex.Message & vbCr & vbCr & System.Environment.StackTrace, MsgBoxStyle.Critical, "Chyba")
+        End Try
+        LoadData()
+    End Sub
 
     Private Sub LoadData()
         Dim conn As New System.Data.OleDb.OleDbConnection(database.ConnStr)

@@ -1,0 +1,47 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class hlavni
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Vazeni1 = New AlneBex.vazeni(4)
+        Me.SuspendLayout()
+        '
+        'Vazeni1
+        '
+        Me.Vazeni1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Vazeni1.Location = New System.Drawing.Point(0, 0)
+        Me.Vazeni1.Name = "Vazeni1"
+        Me.Vazeni1.TabIndex = 0
+        '
+        'hlavni
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(779, 500)
+        Me.Controls.Add(Me.Vazeni1)
+        Me.Name = "hlavni"
+        Me.Text = "Vážení"
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Vazeni1 As AlneBex.vazeni
+End Class
