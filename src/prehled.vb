@@ -136,7 +136,7 @@ Public Class prehled
 
                 Me.MyText += "Tištěno dne: " & Now.ToString & vbNewLine & vbNewLine
                 Me.MyCsv += """Celkem"";;;"
-                Me.MyCsv += """" + s.ToString("N").PadLeft(8) + """" + ";" + """" + vbNewLine
+                Me.MyCsv += """" + s.ToString("N").PadLeft(8) + """" + ";" + """""" + vbNewLine
                 reader.Close()
                 Me.RichTextBox1.Text = Me.MyText
             Catch exc2 As Exception
