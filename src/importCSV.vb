@@ -1,5 +1,5 @@
 Public Class importCSV
-    Dim fileName As String
+    Protected fileName As String
 
     Sub New(ByVal fileName As String)
         InitializeComponent()
@@ -7,6 +7,13 @@ Public Class importCSV
     End Sub
 
     Private Sub importCSV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ReadFile()
+    End Sub
+
+    ''' <summary>
+    ''' Lists the weighings of the file in ListView1, in the columns of the main list.
+    ''' </summary>
+    Protected Overridable Sub ReadFile()
         Try
             ' Reads the CSV that the program exports: the header and the total line are skipped,
             ' since their first field is not a date.

@@ -1,12 +1,14 @@
+''' <summary>
+''' The dialog of importCSV, listing and importing the table vazeni of a SQLite3 file instead.
+''' </summary>
 Public Class importDB
-    Dim fileName As String
 
     Sub New(ByVal fileName As String)
+        MyBase.New(fileName)
         InitializeComponent()
-        Me.fileName = fileName
     End Sub
 
-    Private Sub importDB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Protected Overrides Sub ReadFile()
         ' The SQLite3 file has the program's own table vazeni.
         Dim conn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & fileName & ";FailIfMissing=True")
         Dim comm As New Mono.Data.Sqlite.SqliteCommand("Select dt, vhdata, hmot, plu, popis FROM vazeni", conn)
@@ -22,10 +24,5 @@ Public Class importDB
         End Try
         conn.Close()
         conn.Dispose()
-    End Sub
-
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        database.Import(ListView1.Items)
-        Me.Close()
     End Sub
 End Class
