@@ -31,9 +31,10 @@ Public Class PrehledTests
     <Fact>
     Public Sub OverviewSelectsTheRangeAndThePlu()
         AddRows()
-        Dim plus As String() = Nothing, all As String = "", one As String = ""
+        Dim plus As String() = Nothing, all As String = "", one As String = "", icon As Image = Nothing
         Answer(Sub(f As Form)
                    Dim pr As AlneBex.prehled = CType(f, AlneBex.prehled)
+                   icon = pr.Button6.Image
                    plus = pr.selPlu.Items.Cast(Of String).ToArray()
                    Choose(pr, 0)
                    all = pr.RichTextBox1.Text
@@ -42,6 +43,7 @@ Public Class PrehledTests
                    pr.Close()
                End Sub)
         Start().Button6.PerformClick()
+        Assert.Equal(32, icon.Width)
         Assert.Equal({"--Vše--", "101 - Jablka", "102 - Hrusky"}, plus)
         Assert.Contains(Total(19.25), all)
         Assert.Contains(Total(3.25), one)

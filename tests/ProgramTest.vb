@@ -73,6 +73,7 @@ Public MustInherit Class ProgramTest
             top.Close()
         Else
             Dialogs.Add(top.Text)
+            ' Posted, so that a dialog that the answer opens gets its tick too.
             top.BeginInvoke(answers.Dequeue(), top)
         End If
     End Sub
