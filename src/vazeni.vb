@@ -50,6 +50,8 @@ Friend Class vazeni
     Private Sub vazeni_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles MyBase.Paint
         Dim bk1 As Color = Color.FromArgb(80, Color.Teal)
         Dim bk2 As Color = Color.FromArgb(40, Color.PowderBlue)
+        ' A gradient brush can't be made on an empty rectangle, as when the form is minimised.
+        If Me.ClientRectangle.Width = 0 OrElse Me.ClientRectangle.Height = 0 Then Exit Sub
         Dim g As New System.Drawing.Drawing2D.LinearGradientBrush(Me.ClientRectangle, bk1, bk2, System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
         e.Graphics.FillRectangle(g, Me.ClientRectangle)
         g.Dispose()

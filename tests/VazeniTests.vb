@@ -23,6 +23,10 @@ Public Class VazeniTests
         Dim list As ListView = Start().ListView1
         Assert.Equal({"Chyba"}, Dialogs)
         Assert.Equal(1, list.Items.Count)
+        ' A scale on another port is opened on that port.
+        IO.File.WriteAllText("COM5", "")
+        Call New AlneBex.vazeni(5).Dispose()
+        Assert.Equal({"Chyba"}, Dialogs)
     End Sub
 
     Private Shared Sub Print(ByVal printout As String)
