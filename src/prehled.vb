@@ -56,9 +56,9 @@ Public Class prehled
     End Sub
 
     Private Sub prehled_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim linmen As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, Color.FromArgb(80, Color.Teal), Color.FromArgb(40, Color.PowderBlue), Drawing2D.LinearGradientMode.BackwardDiagonal)
-        e.Graphics.FillRectangle(linmen, Me.ClientRectangle)
-        linmen.Dispose()
+        Dim brush As New Drawing2D.LinearGradientBrush(Me.ClientRectangle, Color.FromArgb(80, Color.Teal), Color.FromArgb(40, Color.PowderBlue), Drawing2D.LinearGradientMode.BackwardDiagonal)
+        e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
     End Sub
 
 

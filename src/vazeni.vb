@@ -52,9 +52,9 @@ Friend Class vazeni
         Dim bk2 As Color = Color.FromArgb(40, Color.PowderBlue)
         ' A gradient brush can't be made on an empty rectangle, as when the form is minimised.
         If Me.ClientRectangle.Width = 0 OrElse Me.ClientRectangle.Height = 0 Then Exit Sub
-        Dim g As New System.Drawing.Drawing2D.LinearGradientBrush(Me.ClientRectangle, bk1, bk2, System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
-        e.Graphics.FillRectangle(g, Me.ClientRectangle)
-        g.Dispose()
+        Dim brush As New System.Drawing.Drawing2D.LinearGradientBrush(Me.ClientRectangle, bk1, bk2, System.Drawing.Drawing2D.LinearGradientMode.BackwardDiagonal)
+        e.Graphics.FillRectangle(brush, Me.ClientRectangle)
+        brush.Dispose()
 
     End Sub
 
