@@ -64,21 +64,21 @@ Public Class prehled
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         Dim cn As New OleDb.OleDbConnection(database.ConnStr)
-        Dim oad As String = dOD.Value.Year & "-" & dOD.Value.Month & "-" & dOD.Value.Day & " " & hOD.Value & ":" & miOD.Value & ":00"
+        Dim dateFrom As String = dOD.Value.Year & "-" & dOD.Value.Month & "-" & dOD.Value.Day & " " & hOD.Value & ":" & miOD.Value & ":00"
         ' The end time uses seconds :59 so the chosen end minute counts in full. For example, 23
         ' and 59 give "23:59:59".
-        Dim oad_to As String = dDO.Value.Year & "-" & dDO.Value.Month & "-" & dDO.Value.Day & " " & hDO.Value & ":" & miDO.Value & ":59"
+        Dim dateTo As String = dDO.Value.Year & "-" & dDO.Value.Month & "-" & dDO.Value.Day & " " & hDO.Value & ":" & miDO.Value & ":59"
         Dim plu As String = ""
         Dim sql As String = ""
         If selPlu.SelectedIndex > 0 Then
             ' Item 0 of selPlu is the "all" entry, so combo index N maps to sort(N - 1).
-            Dim o As ArrayList = sort(selPlu.SelectedIndex - 1)
+            Dim pair As ArrayList = sort(selPlu.SelectedIndex - 1)
 
-            plu = CType(o(0), String)
+            plu = CType(pair(0), String)
             ' OLE DB binds "?" by position, not by name. The "@plu" name added below is ignored.
-            sql = "Select * FROM vazeni where dt>=#" + oad + "# and dt<=#" + oad_to + "# and plu=? order by dt desc"
+            sql = "Select * FROM vazeni where dt>=#" + dateFrom + "# and dt<=#" + dateTo + "# and plu=? order by dt desc"
         Else
-            sql = "Select * FROM vazeni where dt>=#" + oad + "# and dt<=#" + oad_to + "# order by dt desc"
+            sql = "Select * FROM vazeni where dt>=#" + dateFrom + "# and dt<=#" + dateTo + "# order by dt desc"
         End If
         Dim cmd As New OleDb.OleDbCommand(sql, cn)
         ' This must test the same condition as above. Otherwise the parameter count no longer
