@@ -21,7 +21,6 @@ Public Class prehled
         ' A plu stored with two descriptions yields two entries. Either entry filters by plu
         ' alone, so it returns the rows of both.
         Dim cmd As New OleDb.OleDbCommand("Select plu, popis FROM vazeni group by plu, popis order by plu", cn)
-        Dim outer As New ArrayList
         Dim inner As ArrayList
 
         Try
@@ -74,7 +73,7 @@ Public Class prehled
             ' Item 0 of selPlu is the "all" entry, so combo index N maps to sort(N - 1).
             Dim pair As ArrayList = sort(selPlu.SelectedIndex - 1)
 
-            plu = CType(pair(0), String)
+            plu = pair(0)
             ' OLE DB binds "?" by position, not by name. The "@plu" name added below is ignored.
             sql = "Select * FROM vazeni where dt>=#" + dateFrom + "# and dt<=#" + dateTo + "# and plu=? order by dt desc"
         Else
@@ -113,7 +112,7 @@ Public Class prehled
                     ' These ordinals depend on the column order that "Select *" returns from
                     ' vazeni. Column 3 must be a Double.
                     Me.MyText += reader.GetDateTime(1).ToString.PadRight(20) + " | "
-                    Me.MyText += reader.GetString(2).ToString.PadLeft(8) + " | "
+                    Me.MyText += reader.GetString(2).PadLeft(8) + " | "
                     Me.MyText += reader.GetDouble(3).ToString.PadLeft(8) + " | " + vbNewLine
                     Me.MyText += reader.GetString(4) + " " + reader.GetString(5) + vbNewLine + vbNewLine
                     Me.MyText += "".PadLeft(44, "-"c) + vbNewLine
@@ -121,7 +120,7 @@ Public Class prehled
 
                     Me.MyCsv += """" + reader.GetDateTime(1).ToShortDateString + """" + ";"
                     Me.MyCsv += """" + reader.GetDateTime(1).ToLongTimeString + """" + ";"
-                    Me.MyCsv += """" + reader.GetString(2).ToString() + """" + ";"
+                    Me.MyCsv += """" + reader.GetString(2) + """" + ";"
                     Me.MyCsv += """" + reader.GetDouble(3).ToString() + """" + ";"
                     Me.MyCsv += """" + reader.GetString(4) + """" + ";"
                     Me.MyCsv += """" + reader.GetString(5) + """" + vbNewLine

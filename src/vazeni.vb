@@ -41,7 +41,7 @@ Friend Class vazeni
     Dim mdate As String = ""
 
     Private Delegate Sub UpdateScreen(ByVal plu As String, ByVal popis As String, ByVal mj As String, ByVal hmot As Double)
-    Dim m_UpdateScreen As [UpdateScreen]
+    Dim m_UpdateScreen As UpdateScreen
 
     Private Sub vazeni_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadData()
